@@ -9,7 +9,8 @@ Imports Npgsql
 Public NotInheritable Class FormDriver
     Implements IDisposable
 
-    Public Const ConnectionString As String = "Host=localhost;Port=5432;Database=h0703mt_test;Username=h0703mt;Password=h0703mt"
+    Public Shared ReadOnly Database As String = If(Environment.GetEnvironmentVariable("H0703MT_TEST_DB"), "h0703mt_test")
+    Public Shared ReadOnly ConnectionString As String = "Host=localhost;Port=5432;Database=" & Database & ";Username=h0703mt;Password=h0703mt"
     Public Shared ReadOnly Folder As String = IO.Path.GetDirectoryName(GetType(FormDriver).Assembly.Location)
 
     Public ReadOnly Form As frmH0703MT
@@ -31,7 +32,7 @@ Public NotInheritable Class FormDriver
         End Using
         Dim xml As New Xml.XmlDocument
         xml.Load(IO.Path.Combine(Folder, "clsCommDB.template.xml"))
-        xml.SelectSingleNode("//Database").InnerText = "h0703mt_test"
+        xml.SelectSingleNode("//Database").InnerText = Database
         For Each strSetting As String In If(strSettings, {})
             Dim strPair() As String = strSetting.Split("="c)
             xml.SelectSingleNode("//" & strPair(0)).InnerText = strPair(1)
@@ -121,6 +122,19 @@ Public NotInheritable Class FormDriver
         Pump(30)
         txt.Text = strText
         Press(txt, System.Windows.Forms.Keys.Return)
+    End Sub
+
+    Public ReadOnly Property Grid As GrapeCity.Win.MultiRow.GcMultiRow
+        Get
+            Return Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)("mrsMEISAI")
+        End Get
+    End Property
+
+    ''' <summary>Types the text into the grid's current cell and presses Enter (the grid's MoveToNextCell).</summary>
+    Public Sub GridEnter(ByVal strText As String)
+        Grid.EditingControl.Text = strText
+        GrapeCity.Win.MultiRow.SelectionActions.MoveToNextCell.Execute(Grid)
+        Pump()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
