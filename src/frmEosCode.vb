@@ -12,6 +12,7 @@ Public Class frmEosCode
     Private WithEvents btnCancel As Button
 
     Sub New()
+        Me.Name = "frmEosCode"
         Me.Text = "商品選択"
         Me.FormBorderStyle = FormBorderStyle.FixedDialog
         Me.StartPosition = FormStartPosition.CenterParent

@@ -15,10 +15,12 @@ Namespace frmDENP_GET
         Private ReadOnly lv As ListView
 
         Public Sub New()
+            Name = "frmDENP_GET"
             Text = "伝票検索"
             Size = New Size(640, 450)
             lv = Choosers.ChooserParts.NewList(Me, AddressOf OK, "棚卸日付:95:0000/00/00", "店舗:60", "端末:50",
                                                "伝票番号:85", "棚番号:80", "担当者:80", "行数:50")
+            lv.Name = "lvwDenp"
         End Sub
 
         ' Made once and shown again: every showing clears the outputs and reads the slips anew.

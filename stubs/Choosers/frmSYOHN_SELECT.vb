@@ -17,12 +17,14 @@ Namespace frmSYOHN_SELECT
         Public mudtOutSYOHN() As SYOHN
 
         Private ReadOnly lv As ListView
-        Private ReadOnly txtFind As New TextBox With {.Location = New Point(60, 6), .Width = 250}
+        Private ReadOnly txtFind As New TextBox With {.Name = "txtFind", .Location = New Point(60, 6), .Width = 250}
 
         Public Sub New()
+            Name = "frmSYOHN_SELECT"
             Text = "商品検索"
             Size = New Size(560, 480)
             lv = Choosers.ChooserParts.NewList(Me, AddressOf OK, "商品コード:130", "商品名称:280", "売単価:90:#,##0")
+            lv.Name = "lvwSyohn"
             Dim pnl As New Panel With {.Dock = DockStyle.Top, .Height = 32}
             pnl.Controls.AddRange({New Label With {.Text = "検索", .Location = New Point(10, 9), .AutoSize = True}, txtFind})
             Controls.Add(pnl)
