@@ -356,6 +356,8 @@ Public Module modH0703MT
             frm.KeyPreview = True
             cal.Name = "calDate"
             cal.MaxSelectionCount = 1
+            ' A larger type than the default: in the default one Mono leaves the day names and numbers undrawn.
+            cal.Font = New Font(cal.Font.FontFamily, 11.25!)
             cal.SetDate(datValue)
             frm.Controls.Add(cal)
             frm.ClientSize = cal.Size
