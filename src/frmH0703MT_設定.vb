@@ -10,6 +10,7 @@ Public Class frmH0703MT_設定
     Private WithEvents btnCancel As Button
 
     Sub New()
+        Me.Name = "frmH0703MT_設定"
         Me.Text = "画面設定"
         Me.FormBorderStyle = FormBorderStyle.FixedDialog
         Me.StartPosition = FormStartPosition.CenterParent
