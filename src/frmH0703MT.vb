@@ -1916,7 +1916,8 @@ Err_ItemLength:
 
             Case "UKIN"
                 decNewValue = Val(strData)
-                If gudtMeisai(intMRow + 1).decUKIN <> decNewValue Then
+                ' In tax-included mode the cell holds the tax-included price.
+                If If(gblnUKINSmode, gudtMeisai(intMRow + 1).decUKINS, gudtMeisai(intMRow + 1).decUKIN) <> decNewValue Then
                     If gblnUKINSmode Then
                         Call subCell_UKINS(intMRow, decNewValue)
                     Else
