@@ -273,6 +273,7 @@ Public Class GcMultiRow
         OpenEditor()
         Invalidate()
         If same Then Return
+        Dim hadFocus = ContainsFocus
         mEntering += 1
         Try
             RaiseEvent CellEnter(Me, New CellEventArgs(r, mRows(r).Cells(idx).Name))
@@ -290,6 +291,8 @@ Public Class GcMultiRow
                 mSkipValidate = False
             End Try
         Loop
+        ' A message box shown from CellEnter takes the focus, and under Mono no control gets it back when it closes.
+        If hadFocus AndAlso Not ContainsFocus Then Focus()
     End Sub
 
     Private Sub DropCurrent()
