@@ -594,6 +594,7 @@ Public Class NumericUpDownEditingControl
             Return Math.Max(Minimum, Math.Min(Maximum, d))
         End Get
         Set(value As Decimal)
+            UserEdit = False
             MyBase.Value = Math.Max(Minimum, Math.Min(Maximum, value))
             UpdateEditText()
         End Set

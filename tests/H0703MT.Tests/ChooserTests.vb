@@ -28,6 +28,12 @@ Public Class ChooserTests
         drv.Enter("txtTana", "5") : drv.Enter("txtSTime", "1230") : drv.Enter("txtDenp", "")
     End Sub
 
+    ' Types into the grid's editor as keys do: the text counts as the user's own edit.
+    Private Shared Sub TypeInCell(ByVal drv As FormDriver, ByVal strText As String)
+        drv.Grid.EditingControl.Text = strText
+        GetType(UpDownBase).GetProperty("UserEdit", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(drv.Grid.EditingControl, True)
+    End Sub
+
     <Fact>
     Public Sub SearchListsTheStoresSlipsAndLoadsThePickedOne()
         FormDriver.Prepare(Products & "INSERT INTO tenpo (kaisya, cd, nm) VALUES (1, 2, '駅前店');" &
@@ -109,18 +115,18 @@ Public Class ChooserTests
                            " (1, 1, 333, 4900000000023), (1, 1, 333, 4900000000030), (1, 2, 999, 4900000000023);")
         Using drv As New FormDriver()
             ToFirstLine(drv)
-            drv.Grid.EditingControl.Text = "111"               ' one match
+            TypeInCell(drv, "111")               ' one match
             drv.Press(drv.Grid.EditingControl, Keys.Add)
             Assert.Equal("お茶", drv.Grid(0, "JAN_NM").Value)
             Assert.Equal("KOSU", drv.Grid.CurrentCell.Name)
             drv.GridEnter("3")
             Assert.Equal(1, drv.Grid.CurrentRow.Index)
-            drv.Grid.EditingControl.Text = "999"               ' only another store has it
+            TypeInCell(drv, "999")               ' only another store has it
             drv.Press(drv.Grid.EditingControl, Keys.Oemplus)
             Assert.Equal({"このＥＯＳコードはありません"}, drv.Dialogs)
             Assert.Equal("JAN", drv.Grid.CurrentCell.Name)
             drv.Answer(Sub(f) Pick(f, "lvwJan", 1, "麦茶"))  ' several
-            drv.Grid.EditingControl.Text = "333"
+            TypeInCell(drv, "333")
             drv.Press(drv.Grid.EditingControl, Keys.Add)
             Assert.Equal({"このＥＯＳコードはありません", "frmEosCode"}, drv.Dialogs)
             Assert.Equal(4900000000030D, CDec(drv.Grid(1, "JAN").Value))
