@@ -18,8 +18,10 @@ Namespace frmMS_GET
         Private ReadOnly pnlCond(1) As Panel, lblCond(1) As Label, txtFrom(1), txtTo(1) As TextBox
 
         Public Sub New()
+            Name = "frmMS_GET"
             Size = New Size(420, 450)
             lv = Choosers.ChooserParts.NewList(Me, AddressOf OK, "コード:100", "名称:270")
+            lv.Name = "lvwMaster"
             For i = 1 To 0 Step -1   ' one row a condition; the row added last docks topmost
                 lblCond(i) = New Label With {.Location = New Point(8, 9), .AutoSize = True}
                 txtFrom(i) = New TextBox With {.Location = New Point(80, 6), .Width = 90}

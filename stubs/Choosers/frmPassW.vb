@@ -7,9 +7,10 @@ Namespace FrmPassWard
         ' The number typed (0 when blank or cancelled).
         Public mintPassWord As Integer
 
-        Private ReadOnly txtPass As New TextBox With {.PasswordChar = "*"c, .MaxLength = 9, .Location = New Point(100, 14), .Width = 140}
+        Private ReadOnly txtPass As New TextBox With {.Name = "txtPass", .PasswordChar = "*"c, .MaxLength = 9, .Location = New Point(100, 14), .Width = 140}
 
         Public Sub New()
+            Name = "frmPassW"
             Text = "パスワード入力"
             FormBorderStyle = FormBorderStyle.FixedDialog
             MinimizeBox = False
