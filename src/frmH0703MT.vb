@@ -2279,7 +2279,7 @@ UKINS_Set:
                 gudtIniValue(i).decUKINS = .decUKINS
             End With
         Next
-        mrsMEISAI.Rows(intR + 1).Cells("RowHeaderCell1").Value = "*"
+        mrsMEISAI.Rows(intM_Raed_Max).Cells("RowHeaderCell1").Value = "*"
 
     End Sub
 
@@ -2396,7 +2396,7 @@ UKINS_Set:
                     .intSDATE = udtM.intSDATE
                     .intSTIME = udtM.intSTIME
                     .intTANA = udtM.intTANA
-                    .lngTANTO = gobjTNATZ.mlngTANTO
+                    .lngTANTO = udtM.lngTANTO
 
                     .intSIIRE = gobjSYOHN.mudtSYOHN(0).mintSIIRE
                     .intMAKER = gobjSYOHN.mudtSYOHN(0).mintMAKER
