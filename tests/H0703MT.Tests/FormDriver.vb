@@ -138,11 +138,11 @@ Public NotInheritable Class FormDriver
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        mTimer.Stop()
         If Not Form.IsDisposed Then
             Form.Close()
             Form.Dispose()
         End If
         Pump(50)
+        mTimer.Stop()
     End Sub
 End Class

@@ -147,10 +147,6 @@ Public Class SlipTests
             Assert.Equal("*", drv.Grid.Rows(0).Cells("RowHeaderCell1").Value)
             Assert.Equal("4", drv.Ctl(Of Control)("txtTanmatu").Text)
             Assert.False(drv.Ctl(Of Control)("pnlKey").Enabled)
-            ' The key fields are taken from line 1, which is empty: the date shows 00/00/00, which the
-            ' date box refuses on close.
-            drv.FKey(3)
-            drv.Ctl(Of Control)("txtSDate").Text = ""
         End Using
     End Sub
 
