@@ -1466,7 +1466,7 @@ Err_ItemLength:
         cboTenpo.Width = cboTenpo.Width + lblTenpoNM.Width
     End Sub
     Private Sub cboTenpo_DropDownClosed(sender As Object, e As EventArgs) Handles cboTenpo.DropDownClosed
-        cboTenpo.Width = cboTenpo.Width - lblTenpoNM.Width
+        If cboTenpo.Width - lblTenpoNM.Width >= 20 Then cboTenpo.Width = cboTenpo.Width - lblTenpoNM.Width
         txtTanto.Focus()
     End Sub
     Private Sub cboTenpo_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles cboTenpo.SelectionChangeCommitted
@@ -1474,8 +1474,8 @@ Err_ItemLength:
         ' The list index is taken as the row index of gdtbTENPO.
         txtTenpo.Text = gdtbTENPO.Rows(cboTenpo.SelectedIndex).Item("CD").ToString
         lblTenpoNM.Text = gdtbTENPO.Rows(cboTenpo.SelectedIndex).Item("NM").ToString
-        ' Shrinks only while still widened, so together with DropDownClosed the width returns to
-        ' 20 once.
+        ' Shrinks only while still widened, as DropDownClosed does, so the width returns to 20
+        ' once whichever of the two comes first.
         If cboTenpo.Width - lblTenpoNM.Width >= 20 Then cboTenpo.Width = cboTenpo.Width - lblTenpoNM.Width
         txtTanto.Focus()
     End Sub
@@ -1485,7 +1485,7 @@ Err_ItemLength:
         cboTanto.Width = cboTanto.Width + lblTantoNM.Width
     End Sub
     Private Sub cboTanto_DropDownClosed(sender As Object, e As EventArgs) Handles cboTanto.DropDownClosed
-        cboTanto.Width = cboTanto.Width - lblTantoNM.Width
+        If cboTanto.Width - lblTantoNM.Width >= 20 Then cboTanto.Width = cboTanto.Width - lblTantoNM.Width
         txtTana.Focus()
     End Sub
     Private Sub cboTanto_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles cboTanto.SelectionChangeCommitted

@@ -39,6 +39,15 @@ Public Class OperatorTests
         drv.Pump()
     End Sub
 
+    Private Shared Sub ComboPick(ByVal drv As FormDriver, ByVal cbo As ComboBox, ByVal intIndex As Integer)
+        Dim intWidth As Integer = cbo.Width
+        Raise(drv, cbo, "OnDropDown")
+        cbo.SelectedIndex = intIndex
+        Raise(drv, cbo, "OnSelectionChangeCommitted")
+        Raise(drv, cbo, "OnDropDownClosed")
+        Assert.Equal(intWidth, cbo.Width)
+    End Sub
+
     <Fact>
     Public Sub OperatorSwitchSignsInWithoutOrWithTheRightPasswordAndReopensTheChooserOnAWrongOne()
         FormDriver.Prepare(Masters)
@@ -109,14 +118,13 @@ Public Class OperatorTests
             Raise(drv, drv.Ctl(Of Control)("txtTanto"), "OnDoubleClick")
             Assert.Equal({"3", "鈴木"}, {drv.Ctl(Of Control)("txtTanto").Text, drv.Ctl(Of Label)("lblTantoNM").Text})
 
-            ' The combos pick by list position.
+            ' The combos pick by list position and are as narrow again after the pick (20, scaled with
+            ' the form's font), with the events in the order Mono raises them (the pick before the close).
             Dim cbo As ComboBox = drv.Ctl(Of ComboBox)("cboTenpo")
-            cbo.SelectedIndex = 2
-            Raise(drv, cbo, "OnSelectionChangeCommitted")
+            ComboPick(drv, cbo, 2)
             Assert.Equal({"3", "郊外店"}, {drv.Ctl(Of Control)("txtTenpo").Text, drv.Ctl(Of Label)("lblTenpoNM").Text})
             cbo = drv.Ctl(Of ComboBox)("cboTanto")
-            cbo.SelectedIndex = 1
-            Raise(drv, cbo, "OnSelectionChangeCommitted")
+            ComboPick(drv, cbo, 1)
             Assert.Equal({"2", "佐藤"}, {drv.Ctl(Of Control)("txtTanto").Text, drv.Ctl(Of Label)("lblTantoNM").Text})
 
             ' An unknown operator shows 未登録 and F12 refuses the slip.
