@@ -45,10 +45,11 @@ Public Class frmEosCode
         Try
             Using cmd As New Npgsql.NpgsqlCommand(
                 "SELECT e.jan, COALESCE(s.nm, '') FROM eoscode e" &
-                " LEFT JOIN syohn s ON s.kaisya = e.kaisya AND s.tenpo = e.tenpo AND s.cd = e.jan" &
+                " LEFT JOIN syohn s ON s.kaisya = e.kaisya AND s.tenpo = @syohn_tenpo AND s.cd = e.jan" &
                 " WHERE e.kaisya = @kaisya AND e.tenpo = @tenpo AND e.eos = @eos ORDER BY e.jan", gobjCommDB.mcnnMate)
                 cmd.Parameters.AddWithValue("@kaisya", gintIni会社)
                 cmd.Parameters.AddWithValue("@tenpo", intTenpo)
+                cmd.Parameters.AddWithValue("@syohn_tenpo", If(gintSyohnTenpoLock = 1, 0, intTenpo))
                 cmd.Parameters.AddWithValue("@eos", lngEos)
                 Using rdr = cmd.ExecuteReader()
                     Do While rdr.Read()

@@ -21,14 +21,18 @@ Namespace clsSYOHN
             mudtSYOHN = New Data(0) {}
         End Sub
 
-        ''' <summary>Reads the product keyed by mudtSYOHN(0) (company, store, code) into mudtSYOHN(0); True if it exists.</summary>
+        ''' <summary>
+        ''' Reads the product keyed by mudtSYOHN(0) (company, store, code) into mudtSYOHN(0); True if it exists. With the
+        ''' company's syohn_tenpo_lock 1 it is read under store 0.
+        ''' </summary>
         Public Function fnc商品_get() As Boolean
             Dim k As Data = mudtSYOHN(0)
             Dim d As New Data With {.mintKAISYA = k.mintKAISYA, .mintTENPO = k.mintTENPO, .mlngCD = k.mlngCD}
             Dim blnFound As Boolean = False
             Try
                 Using r = mobjCommDB.fncCmd("SELECT nm, deldate, setkub, sirtax, bumon, itak, siire, maker, dkin, dkins, ukin, ukins " &
-                                            "FROM syohn WHERE kaisya = @k AND tenpo = @t AND cd = @c",
+                                            "FROM syohn WHERE kaisya = @k AND cd = @c AND tenpo = " &
+                                            "CASE WHEN (SELECT syohn_tenpo_lock FROM syskanri WHERE kaisya = @k) = 1 THEN 0 ELSE @t END",
                                             "k", k.mintKAISYA, "t", k.mintTENPO, "c", k.mlngCD).ExecuteReader()
                     If r.Read() Then
                         blnFound = True

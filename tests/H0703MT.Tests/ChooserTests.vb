@@ -91,9 +91,8 @@ Public Class ChooserTests
 
     <Fact>
     Public Sub DoubleClickWithStoreLockListsStoreZeroAndMovesToTheCostWithTotals()
-        ' The form checks the code picked under the store entered (fncCell_JAN), so the product is there too.
-        FormDriver.Prepare(Products & "UPDATE syskanri SET use_kei = 1, syohn_tenpo_lock = 1;" &
-            "INSERT INTO syohn (kaisya, tenpo, cd, nm, bumon, dkin, ukin) VALUES (1, 1, 4900000000047, '本部のパン', 10, 70, 120);")
+        ' The product is under store 0 only: the form's check of the pick reads it there too.
+        FormDriver.Prepare(Products & "UPDATE syskanri SET use_kei = 1, syohn_tenpo_lock = 1;")
         Using drv As New FormDriver()
             ToFirstLine(drv)
             Dim lstNames As New List(Of String)
