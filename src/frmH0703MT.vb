@@ -610,6 +610,9 @@ Public Class frmH0703MT
 
         mblnDoubleAction = True
 
+        ' A value still being typed in the grid is checked and taken in before the slip is built.
+        If mrsMEISAI.IsCurrentCellDirty AndAlso Not mrsMEISAI.EndEdit() Then Return False
+
         ' A single row can only be the blank "*" row, so the slip has no lines.
         If mrsMEISAI.RowCount = 1 Then
             strMsg = "データが完全に入力されていません。 処理を中止します。"
@@ -1070,9 +1073,10 @@ Public Class frmH0703MT
                 End If
 
                 With Me
-                    ' The store is locked once lines begin, because lines are priced for that
-                    ' store.
+                    ' The store, and its combo, are locked once lines begin, because lines are
+                    ' priced for that store.
                     .txtTenpo.Enabled = False
+                    .cboTenpo.Enabled = False
                 End With
                 If mrsMEISAI.RowCount = 0 Then
                     mrsMEISAI.RowCount = 1

@@ -132,6 +132,13 @@ Public Class GcMultiRow
         End Set
     End Property
 
+    ''' <summary>True while the editor holds a value that the current cell does not hold yet.</summary>
+    Public ReadOnly Property IsCurrentCellDirty As Boolean
+        Get
+            Return mEditing AndAlso mEditor.Value <> ToDecimal(CurrentCell.Value)
+        End Get
+    End Property
+
     ''' <summary>The NumericUpDownEditingControl while a cell is edited, else Nothing.</summary>
     Public ReadOnly Property EditingControl As Control
         Get
@@ -168,13 +175,18 @@ Public Class GcMultiRow
 #End Region
 
 #Region "Editing and moving"
-    ''' <summary>Commits the editor's value to the current cell and ends the edit.</summary>
-    Public Sub EndEdit()
-        If Not mEditing Then Return
+    ''' <summary>
+    ''' Commits the editor's value to the current cell and ends the edit. Called outside CellValidating, it
+    ''' validates the cell first and returns False, still editing, when that is cancelled.
+    ''' </summary>
+    Public Function EndEdit() As Boolean
+        If Not mEditing Then Return True
+        If Not mValidating AndAlso Not TryLeave() Then Return False
         CommitEditor()
         mEditing = False
         If Not mValidating Then HideEditor()
-    End Sub
+        Return True
+    End Function
 
     Friend Sub OnCellValueChanged(cell As Cell)
         ' A value set on the cell in edit shows in the editor (left alone when equal, to keep the selection).

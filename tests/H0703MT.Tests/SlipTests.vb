@@ -43,6 +43,7 @@ Public Class SlipTests
             drv.Enter("txtTanto", "2") : drv.Enter("txtTana", "5") : drv.Enter("txtSTime", "1230")
             drv.Enter("txtDenp", "")
             Assert.Equal("2", drv.Ctl(Of Control)("txtDenp").Text)          ' 1 is taken
+            Assert.False(drv.Ctl(Of Control)("cboTenpo").Enabled)             ' the store is locked with its combo
             drv.GridEnter("4900000000016") : drv.GridEnter("3")
             drv.GridEnter("4900000000023") : drv.GridEnter("2")
             drv.GridEnter("4900000000047") : drv.GridEnter("1")
@@ -74,8 +75,8 @@ Public Class SlipTests
             Assert.Equal(Color.Orange, drv.Grid.Rows(1).Cells(0).Style.BackColor)
             Assert.NotEqual(Color.Orange, drv.Grid.Rows(0).Cells(0).Style.BackColor)
             drv.Grid.CurrentCellPosition = New CellPosition(0, "KOSU")
-            drv.GridEnter("7")
             Tick(drv, 1)
+            drv.Grid.EditingControl.Text = "7"                             ' typed, and F12 without Enter
             drv.AnswerWith(DialogResult.Yes)
             drv.FKey(12)
             Assert.Equal("伝票番号 :   77 を変更登録しました。", Msg(drv))
