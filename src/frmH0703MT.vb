@@ -613,8 +613,9 @@ Public Class frmH0703MT
         ' A value still being typed in the grid is checked and taken in before the slip is built.
         If mrsMEISAI.IsCurrentCellDirty AndAlso Not mrsMEISAI.EndEdit() Then Return False
 
-        ' A single row can only be the blank "*" row, so the slip has no lines.
-        If mrsMEISAI.RowCount = 1 Then
+        ' A single row can only be the blank "*" row, so the slip has no lines. A slip without lines
+        ' can still be deleted.
+        If mrsMEISAI.RowCount = 1 AndAlso enmMode <> 処理Mode.削除 Then
             strMsg = "データが完全に入力されていません。 処理を中止します。"
             MessageBox.Show(strMsg, "確認", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return False
@@ -1305,15 +1306,16 @@ LOOP_Error:
         For intI = 1 To UBound(gudtMeisai)
             If fncCheck_DecLength(gudtMeisai(intI).decDKIN, 9, 2) Then GoTo Err_ItemLength
             If fncCheck_DecLength(gudtMeisai(intI).decDKINS, 9, 2) Then GoTo Err_ItemLength
-            ' Prices are limited to 9 characters in all, including any point and sign. Costs
-            ' instead allow 9 integer digits plus 2 decimals.
-            If CStr(gudtMeisai(intI).decUKIN).Length > 9 Then GoTo Err_ItemLength
-            If CStr(gudtMeisai(intI).decUKINS).Length > 9 Then GoTo Err_ItemLength
+            ' Prices are limited to 9 characters in all, including any point and sign, counted on
+            ' the number (a loaded 100.00 counts as 100). Costs instead allow 9 integer digits plus
+            ' 2 decimals.
+            If CStr(CDbl(gudtMeisai(intI).decUKIN)).Length > 9 Then GoTo Err_ItemLength
+            If CStr(CDbl(gudtMeisai(intI).decUKINS)).Length > 9 Then GoTo Err_ItemLength
 
             If fncCheck_DecLength(gudtMeisai(intI).decDKEI, 9, 2) Then GoTo Err_ItemLength
             If fncCheck_DecLength(gudtMeisai(intI).decDKEIS, 9, 2) Then GoTo Err_ItemLength
-            If CStr(gudtMeisai(intI).decUKEI).Length > 9 Then GoTo Err_ItemLength
-            If CStr(gudtMeisai(intI).decUKEIS).Length > 9 Then GoTo Err_ItemLength
+            If CStr(CDbl(gudtMeisai(intI).decUKEI)).Length > 9 Then GoTo Err_ItemLength
+            If CStr(CDbl(gudtMeisai(intI).decUKEIS)).Length > 9 Then GoTo Err_ItemLength
 
         Next
 
@@ -2340,9 +2342,9 @@ UKINS_Set:
         For Y = 0 To Me.mrsMEISAI.RowCount - 2
             intI = Y + 1
             ' Only set lines (intMKUBN 1) are expanded, and only when they are not ticked for
-            ' deletion, have a non-zero quantity and carry no error flag. All other lines go to
-            ' mudtM unchanged.
-            If gudtMeisai(intI).intMKUBN = 1 AndAlso gudtMeisai(intI).intchkDelete = 0 _
+            ' deletion, have a non-zero quantity and carry no error flag, and not for a delete,
+            ' which writes no lines. All other lines go to mudtM unchanged.
+            If enmMode <> 処理Mode.削除 AndAlso gudtMeisai(intI).intMKUBN = 1 AndAlso gudtMeisai(intI).intchkDelete = 0 _
             AndAlso gudtMeisai(intI).decKOSU <> 0 AndAlso gudtMeisai(intI).intTNAERR = 0 Then
                 intTNAERR = fncAdd棚卸バラ(gudtMeisai(intI), lstBara)
                 If intTNAERR < 0 Then Exit For

@@ -14,12 +14,12 @@ Public Class SlipTests
         "INSERT INTO setmf (kaisya, tenpo, cd, gyo, jan, kosu, dkin, dkins, ukin, ukins) VALUES " &
         "(1, 1, 4900000000023, 1, 4900000000030, 6, 10, 11, 20, 22), (1, 1, 4900000000023, 2, 4900000000047, 2, 30, 33, 50, 55);"
 
-    ' Slip 77 of terminal 3 (seq 1): tea × 3, and A × 4 flagged with an error.
+    ' Slip 77 of terminal 3 (seq 1): tea × 3 (priced 1,000,000), and A × 4 flagged with an error.
     Private Const cSlip77 As String = cMaster &
         "INSERT INTO tnatz (kaisya, tenpo, kubn, htno, denp, tanto) VALUES (1, 1, 1, 3, 77, 2);" &
-        "INSERT INTO tnatm (seq, bara, gyo, line, sdate, stime, tana, tanto, bumon, jan, kosu, dkin, dkei, tnaerr) VALUES " &
-        "(1, 0, 1, 1, 20250301, 123000, 5, 2, 10, 4900000000016, 3, 80, 240, 0)," &
-        "(1, 0, 2, 2, 20250301, 123000, 5, 2, 10, 4900000000030, 4, 10, 40, 1);"
+        "INSERT INTO tnatm (seq, bara, gyo, line, sdate, stime, tana, tanto, bumon, jan, kosu, dkin, dkei, ukin, tnaerr) VALUES " &
+        "(1, 0, 1, 1, 20250301, 123000, 5, 2, 10, 4900000000016, 3, 80, 240, 1000000, 0)," &
+        "(1, 0, 2, 2, 20250301, 123000, 5, 2, 10, 4900000000030, 4, 10, 40, 0, 1);"
 
     Private Shared Function Q(ByVal strSql As String) As String
         Return CStr(FormDriver.Scalar(strSql))
@@ -89,7 +89,10 @@ Public Class SlipTests
 
     <Fact>
     Public Sub DeletedSlipIsRemovedWithoutConfirmationWhenNotAsked()
-        FormDriver.Prepare(cSlip77, {"Xml実行chk=0"})
+        ' Slip 77 also holds a set whose component B is gone from the master; slip 78 has no lines.
+        FormDriver.Prepare(cSlip77 & "INSERT INTO tnatm (seq, bara, gyo, line, mkubn, jan, kosu) VALUES (1, 0, 3, 3, 1, 4900000000023, 2);" &
+                           "DELETE FROM syohn WHERE cd = 4900000000047;" &
+                           "INSERT INTO tnatz (kaisya, tenpo, kubn, htno, denp) VALUES (1, 1, 1, 4, 78);", {"Xml実行chk=0"})
         Using drv As New FormDriver()
             drv.FKey(8)
             drv.Enter("txtDenp", "77")
@@ -98,6 +101,9 @@ Public Class SlipTests
             drv.FKey(12)
             Assert.Empty(drv.Dialogs)
             Assert.Equal("伝票番号 :   77 を削除しました。", Msg(drv))
+            drv.Enter("txtDenp", "78")
+            drv.FKey(12)
+            Assert.Equal("伝票番号 :   78 を削除しました。", Msg(drv))
         End Using
         Assert.Equal(0L, FormDriver.Scalar("SELECT count(*) FROM tnatz"))
         Assert.Equal(0L, FormDriver.Scalar("SELECT count(*) FROM tnatm"))
