@@ -575,6 +575,8 @@ Public Class frmH0703MT
                             Dim strMsg As String = "パスワードが違います。担当者入力できません"
                             MessageBox.Show(strMsg, "確認", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             mblnERR_On = True
+                            ' The refused code leaves the header, which shows the signed-in operator again.
+                            CntHP.mcntHP_NAME(8) = Format(glngIni担当者, "00000")
                             Call fnc検索ByMasterGet(enmGetMst, Nothing) '//MasterGET
                         End If
                     End If
@@ -1130,27 +1132,27 @@ Public Class frmH0703MT
                         GoTo LOOP_Error
 
                     Case KeyCtrl.担当者
-                        If Not blnCheck Then GoTo LOOP_Error
+                        If Not blnCheck Then Continue For
                         strErr_Msg = "担当者番号の入力がありません"
                         GoTo LOOP_Error
 
                     Case KeyCtrl.棚番号
-                        If Not blnCheck Then GoTo LOOP_Error
+                        If Not blnCheck Then Continue For
                         strErr_Msg = "棚番号の入力がありません"
                         GoTo LOOP_Error
 
                     Case KeyCtrl.端末番号
-                        If Not blnCheck Then GoTo LOOP_Error
+                        If Not blnCheck Then Continue For
                         strErr_Msg = "端末番号の入力がありません"
                         GoTo LOOP_Error
 
                     Case KeyCtrl.棚卸日付
-                        If Not blnCheck Then GoTo LOOP_Error
+                        If Not blnCheck Then Continue For
                         strErr_Msg = "棚卸日付の入力がありません"
                         GoTo LOOP_Error
 
                     Case KeyCtrl.棚卸時間
-                        If Not blnCheck Then GoTo LOOP_Error
+                        If Not blnCheck Then Continue For
                         strErr_Msg = "棚卸時間の入力がありません"
                         GoTo LOOP_Error
 

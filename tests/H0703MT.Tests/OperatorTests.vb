@@ -71,7 +71,7 @@ Public Class OperatorTests
             ShiftF1(drv)
             Assert.Equal({"frmMS_GET", "frmMS_GET", "frmPassW", "パスワードが違います。担当者入力できません", "frmMS_GET"}, drv.Dialogs)
             Assert.Equal(2L, glngIni担当者)
-            Assert.Equal("佐藤", hp.mcntHP_NAME(9))
+            Assert.Equal({"00002", "佐藤"}, {hp.mcntHP_NAME(8), hp.mcntHP_NAME(9)})
 
             drv.Answer(Sub(f) Pick(f, "3"))
             drv.Answer(Sub(f) TypePass(f, "1234"))

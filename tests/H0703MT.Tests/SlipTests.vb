@@ -147,8 +147,9 @@ Public Class SlipTests
         FormDriver.Prepare(cMaster & "INSERT INTO tnatz (kaisya, tenpo, kubn, htno, denp) VALUES (1, 1, 1, 4, 78);")
         Using drv As New FormDriver()
             drv.FKey(7)
+            drv.Enter("txtDenp", "")                                       ' a blank 棚卸時間 is passed over
             drv.Enter("txtDenp", "80")
-            Assert.Equal({"この棚卸伝票はありません。" & vbNewLine & "処理を中止します"}, drv.Dialogs)
+            Assert.Equal({"伝票番号の入力がありません", "この棚卸伝票はありません。" & vbNewLine & "処理を中止します"}, drv.Dialogs)
             drv.Enter("txtDenp", "78")
             Assert.Equal(1, drv.Grid.RowCount)
             Assert.Equal("*", drv.Grid.Rows(0).Cells("RowHeaderCell1").Value)
