@@ -1284,8 +1284,8 @@ LOOP_Error:
 
     Private Sub txtSDate_Validated(sender As Object, e As EventArgs) Handles txtSDate.Validated
 
-        ' A count date on or before the lock date is refused. The message is skipped while
-        ' validation is cancelled, but focus still returns to the date.
+        ' A count date on or before the lock date is refused. The message, and the return of
+        ' focus to the date, are skipped while validation is cancelled.
         If gblnEnableLockDate_SDate = True And gintLockDate > 0 Then
             If fncCheck_CInt(txtSDate.Text) <= gintLockDate Then
                 If mblnChk_Cancel = False Then
@@ -1655,7 +1655,7 @@ Err_ItemLength:
                         ' validation triggered by that move can tell the code came from an EOS
                         ' lookup.
                         mblnEOS = True
-                        If gintUseKEI > 0 Then
+                        If gintUseKEI = 1 Then
                             mstrNextFocus = "DKIN"
                         Else
                             mstrNextFocus = "KOSU"
@@ -2038,7 +2038,9 @@ Err_ItemLength:
             Return False
         End If
         ' A department line gets a minimal product record: tax class, department and ITAK only.
-        ' Codes and prices stay at their defaults.
+        ' Codes and prices stay at their defaults, and no master prices of an earlier product are
+        ' kept for the line.
+        gudtIniValue(intMRow + 1) = New clsTNAT.ClsTNAT.Data_M
         ReDim gobjSYOHN.mudtSYOHN(0)
         With gobjSYOHN.mudtSYOHN(0)
             .mintSIRTAX = gobjBumon.mudtBUMON(0).mintSIRTAX

@@ -110,7 +110,8 @@ Public Class ChooserTests
 
     <Fact>
     Public Sub EosCodePlusGivesTheProductOrSaysNoneOrListsSeveral()
-        FormDriver.Prepare(Products & "INSERT INTO eoscode (kaisya, tenpo, eos, jan) VALUES (1, 1, 111, 4900000000016)," &
+        FormDriver.Prepare(Products & "UPDATE syskanri SET use_kei = 2;" &
+                           "INSERT INTO eoscode (kaisya, tenpo, eos, jan) VALUES (1, 1, 111, 4900000000016)," &
                            " (1, 1, 333, 4900000000023), (1, 1, 333, 4900000000030), (1, 2, 999, 4900000000023);")
         Using drv As New FormDriver()
             ToFirstLine(drv)
@@ -131,6 +132,10 @@ Public Class ChooserTests
             Assert.Equal(4900000000030D, CDec(drv.Grid(1, "JAN").Value))
             Assert.Equal("麦茶", drv.Grid(1, "JAN_NM").Value)
             Assert.Equal("KOSU", drv.Grid.CurrentCell.Name)
+            drv.Grid.CurrentCellPosition = New GrapeCity.Win.MultiRow.CellPosition(0, "JAN") : drv.Pump()
+            TypeInCell(drv, "111")               ' the line's own product again: on to the quantity as well
+            drv.Press(drv.Grid.EditingControl, Keys.Add)
+            Assert.Equal("0:KOSU", drv.Grid.CurrentRow.Index & ":" & drv.Grid.CurrentCell.Name)
         End Using
     End Sub
 

@@ -109,6 +109,11 @@ Public Class LineTests
             drv.Grid.CurrentCellPosition = New GrapeCity.Win.MultiRow.CellPosition(1, "DKIN") : drv.Pump()
             drv.GridEnter("150")
             Assert.Equal(150D, gudtMeisai(2).decDKINS)
+
+            ' Made a department line, it keeps no master price of 切手: a cost of 100 at 8 % gives 108.
+            drv.Grid.CurrentCellPosition = New GrapeCity.Win.MultiRow.CellPosition(1, "JAN") : drv.Pump()
+            drv.GridEnter("0") : drv.GridEnter("10") : drv.GridEnter("100")
+            Assert.Equal(108D, gudtMeisai(2).decDKINS)
         End Using
 
         ' Tax-included price mode: the price column takes the tax-included price and gives the tax-excluded one.
