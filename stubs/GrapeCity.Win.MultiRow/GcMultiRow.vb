@@ -182,7 +182,7 @@ Public Class GcMultiRow
     Public Function EndEdit() As Boolean
         If Not mEditing Then Return True
         If Not mValidating AndAlso Not TryLeave() Then Return False
-        CommitEditor()
+        If mEditing Then CommitEditor()
         mEditing = False
         If Not mValidating Then HideEditor()
         Return True
