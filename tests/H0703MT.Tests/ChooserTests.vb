@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports Xunit
 
-''' <summary>Issue 8: the slip search, the product chooser, EOS codes and the calendar, through the form.</summary>
+''' <summary>The slip search, the product chooser, EOS codes and the calendar, through the form.</summary>
 Public Class ChooserTests
 
     Private Const Products As String =

@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports Xunit
 
-''' <summary>Issue 5: slip lines (product, department and set lookups, prices, tax and totals), through the form's grid.</summary>
+''' <summary>Slip lines (product, department and set lookups, prices, tax and totals), through the form's grid.</summary>
 Public Class LineTests
 
     ' Department 10 converts tax, 20 keeps both prices equal. お茶's stored tax-included prices (89, 111) differ from

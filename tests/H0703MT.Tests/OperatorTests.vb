@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports Xunit
 
-''' <summary>Issue 7: the operator switch, the slip passwords and the master chooser, through the form.</summary>
+''' <summary>The operator switch, the slip passwords and the master chooser, through the form.</summary>
 Public Class OperatorTests
 
     Private Const Masters As String =

@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>Issues 4 and 9: the key panel, the header, the key fields' exit check, the screen settings and exit.</summary>
+''' <summary>The key panel, the header, the key fields' exit check, the screen settings and exit.</summary>
 Public Class ScreenTests
 
     Private Const C_佐藤 As String = "INSERT INTO tanto (kaisya, cd, nm, password, level) VALUES (1, 2, '佐藤', 0, 3);"

@@ -1,7 +1,7 @@
 Imports GrapeCity.Win.MultiRow
 Imports Xunit
 
-''' <summary>Issue 6: slips stored, loaded, changed and deleted through gobjTNATZ.</summary>
+''' <summary>Slips stored, loaded, changed and deleted through gobjTNATZ.</summary>
 Public Class SlipTests
 
     ' Store 1: tea, a set of 6 A + 2 B, operator 2.

@@ -2,7 +2,7 @@ Imports Xunit
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-''' <summary>Issue 2: the program starts on the database and shows who and where.</summary>
+''' <summary>The program starts on the database and shows who and where.</summary>
 Public Class StartTests
 
     <Fact>
