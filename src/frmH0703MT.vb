@@ -463,13 +463,13 @@ Public Class frmH0703MT
         ' オブジェクトの作成
         Dim objSerializer As New System.Xml.Serialization.XmlSerializer(GetType(XmlData))
 
-        mXml画面定義.Xml店舗 = fncMake1Line(gudt項目Data(2))
-        mXml画面定義.Xml担当者 = fncMake1Line(gudt項目Data(3))
-        mXml画面定義.Xml棚番号 = fncMake1Line(gudt項目Data(4))
-        mXml画面定義.Xml端末番号 = fncMake1Line(gudt項目Data(5))
-        mXml画面定義.Xml棚卸日付 = fncMake1Line(gudt項目Data(6))
-        mXml画面定義.Xml棚卸時間 = fncMake1Line(gudt項目Data(7))
-        mXml画面定義.Xml伝票番号 = fncMake1Line(gudt項目Data(8))
+        mXml画面定義.Xml店舗 = fncMake1Line(gudt項目Data(KeyCtrl.店舗))
+        mXml画面定義.Xml担当者 = fncMake1Line(gudt項目Data(KeyCtrl.担当者))
+        mXml画面定義.Xml棚番号 = fncMake1Line(gudt項目Data(KeyCtrl.棚番号))
+        mXml画面定義.Xml端末番号 = fncMake1Line(gudt項目Data(KeyCtrl.端末番号))
+        mXml画面定義.Xml棚卸日付 = fncMake1Line(gudt項目Data(KeyCtrl.棚卸日付))
+        mXml画面定義.Xml棚卸時間 = fncMake1Line(gudt項目Data(KeyCtrl.棚卸時間))
+        mXml画面定義.Xml伝票番号 = fncMake1Line(gudt項目Data(KeyCtrl.伝票番号))
 
         '出力の実行
         objSerializer.Serialize(objWriter, mXml画面定義)
@@ -800,48 +800,48 @@ Public Class frmH0703MT
             Call .mcntFP_Init()
 
             .mcntFPintF_FUNC(0) = True
-            .mcntFPintF_FUNC(1) = True
+            .mcntFPintF_FUNC(F終了) = True
 
-            .mcntFPstrL_NAME(1) = "F1"
-            .mcntFPstrB_NAME(1) = "終了"
-            .mcntFPcolBColor(1) = Color.LightCoral
-            .mcntFPcolFColor(1) = Color.Black
+            .mcntFPstrL_NAME(F終了) = "F1"
+            .mcntFPstrB_NAME(F終了) = "終了"
+            .mcntFPcolBColor(F終了) = Color.LightCoral
+            .mcntFPcolFColor(F終了) = Color.Black
 
-            .mcntFPintF_FUNC(3) = False
-            .mcntFPstrL_NAME(3) = "F3"
-            .mcntFPstrB_NAME(3) = "中止"
-            .mcntFPcolBColor(3) = Color.LightPink
-            .mcntFPcolFColor(3) = Color.Red
+            .mcntFPintF_FUNC(F中止) = False
+            .mcntFPstrL_NAME(F中止) = "F3"
+            .mcntFPstrB_NAME(F中止) = "中止"
+            .mcntFPcolBColor(F中止) = Color.LightPink
+            .mcntFPcolFColor(F中止) = Color.Red
 
-            .mcntFPintF_FUNC(5) = False
-            .mcntFPstrL_NAME(5) = "F5"
-            .mcntFPstrB_NAME(5) = CommonConst.Fn_F5_NAME_B
-            .mcntFPcolBColor(5) = gcolBフリー
-            .mcntFPcolFColor(5) = gcolFフリー
+            .mcntFPintF_FUNC(Fフリー) = False
+            .mcntFPstrL_NAME(Fフリー) = "F5"
+            .mcntFPstrB_NAME(Fフリー) = CommonConst.Fn_F5_NAME_B
+            .mcntFPcolBColor(Fフリー) = gcolBフリー
+            .mcntFPcolFColor(Fフリー) = gcolFフリー
 
-            .mcntFPintF_FUNC(6) = False
-            .mcntFPstrL_NAME(6) = "F6"
-            .mcntFPstrB_NAME(6) = "新規"
-            .mcntFPcolBColor(6) = gcolB新規
-            .mcntFPcolFColor(6) = gcolF新規
+            .mcntFPintF_FUNC(F新規) = False
+            .mcntFPstrL_NAME(F新規) = "F6"
+            .mcntFPstrB_NAME(F新規) = "新規"
+            .mcntFPcolBColor(F新規) = gcolB新規
+            .mcntFPcolFColor(F新規) = gcolF新規
 
-            .mcntFPintF_FUNC(7) = False
-            .mcntFPstrL_NAME(7) = "F7"
-            .mcntFPstrB_NAME(7) = "変更"
-            .mcntFPcolBColor(7) = gcolB変更
-            .mcntFPcolFColor(7) = gcolF変更
+            .mcntFPintF_FUNC(F変更) = False
+            .mcntFPstrL_NAME(F変更) = "F7"
+            .mcntFPstrB_NAME(F変更) = "変更"
+            .mcntFPcolBColor(F変更) = gcolB変更
+            .mcntFPcolFColor(F変更) = gcolF変更
 
-            .mcntFPintF_FUNC(8) = False
-            .mcntFPstrL_NAME(8) = "F8"
-            .mcntFPstrB_NAME(8) = "削除"
-            .mcntFPcolBColor(8) = gcolB削除
-            .mcntFPcolFColor(8) = gcolF削除
+            .mcntFPintF_FUNC(F削除) = False
+            .mcntFPstrL_NAME(F削除) = "F8"
+            .mcntFPstrB_NAME(F削除) = "削除"
+            .mcntFPcolBColor(F削除) = gcolB削除
+            .mcntFPcolFColor(F削除) = gcolF削除
 
-            .mcntFPintF_FUNC(9) = False
-            .mcntFPstrL_NAME(9) = "F9"
-            .mcntFPstrB_NAME(9) = "印刷"
-            .mcntFPcolBColor(9) = gcolB印字
-            .mcntFPcolFColor(9) = gcolF印字
+            .mcntFPintF_FUNC(F印刷) = False
+            .mcntFPstrL_NAME(F印刷) = "F9"
+            .mcntFPstrB_NAME(F印刷) = "印刷"
+            .mcntFPcolBColor(F印刷) = gcolB印字
+            .mcntFPcolFColor(F印刷) = gcolF印字
 
             .mcntFPintF_FUNC(F検索) = False
             .mcntFPstrL_NAME(F検索) = "F11"
@@ -963,25 +963,25 @@ Public Class frmH0703MT
         Dim strData() As String
 
         strData = Split(mXml画面定義.Xml店舗, ",")
-        Call sub各項目定義変換処理(strData, 2)
+        Call sub各項目定義変換処理(strData, KeyCtrl.店舗)
 
         strData = Split(mXml画面定義.Xml担当者, ",")
-        Call sub各項目定義変換処理(strData, 3)
+        Call sub各項目定義変換処理(strData, KeyCtrl.担当者)
 
         strData = Split(mXml画面定義.Xml棚番号, ",")
-        Call sub各項目定義変換処理(strData, 4)
+        Call sub各項目定義変換処理(strData, KeyCtrl.棚番号)
 
         strData = Split(mXml画面定義.Xml端末番号, ",")
-        Call sub各項目定義変換処理(strData, 5)
+        Call sub各項目定義変換処理(strData, KeyCtrl.端末番号)
 
         strData = Split(mXml画面定義.Xml棚卸日付, ",")
-        Call sub各項目定義変換処理(strData, 6)
+        Call sub各項目定義変換処理(strData, KeyCtrl.棚卸日付)
 
         strData = Split(mXml画面定義.Xml棚卸時間, ",")
-        Call sub各項目定義変換処理(strData, 7)
+        Call sub各項目定義変換処理(strData, KeyCtrl.棚卸時間)
 
         strData = Split(mXml画面定義.Xml伝票番号, ",")
-        Call sub各項目定義変換処理(strData, 8)
+        Call sub各項目定義変換処理(strData, KeyCtrl.伝票番号)
 
     End Sub
     ''' <summary>
@@ -1122,9 +1122,9 @@ Public Class frmH0703MT
     Private Function fncCheck_HeddaKeyValue(ByVal blnCheck As Boolean) As Boolean
         '//key項目入力検査
         Dim strErr_Msg As String = ""
-        Dim intI As Integer = 2
+        Dim intI As Integer = KeyCtrl.店舗
 
-        For intI = 2 To 8
+        For intI = KeyCtrl.店舗 To KeyCtrl.伝票番号
             If mctrlKey(intI).Text = "" Then
                 Select Case intI
                     Case KeyCtrl.店舗
@@ -1212,7 +1212,7 @@ LOOP_Error:
     ''
     Private Sub subInit_KeyControl(ByVal bln初期化 As Boolean)
 
-        Dim intI As Integer = 2
+        Dim intI As Integer = KeyCtrl.店舗
         Do
             ' A field is reset only when its definition sets intInit > 0, or when bln初期化 forces a
             ' full reset. Other fields keep the previous slip's values.
@@ -1262,7 +1262,7 @@ LOOP_Error:
         Dim intI As Integer
         mblnChk_Cancel = True
         '//設定の[項目Slection]  ｲﾁ番号確認
-        For intI = 2 To 8
+        For intI = KeyCtrl.店舗 To KeyCtrl.伝票番号
             '//ﾌｫｰｶｽ」を探す
             If gudt項目Data(intI).intFocus > 0 Then
                 mctrlKey(intI).Focus()
@@ -1270,7 +1270,7 @@ LOOP_Error:
                 Exit Sub
             End If
         Next intI
-        mctrlKey(4).Focus()
+        mctrlKey(KeyCtrl.棚番号).Focus()
         mblnChk_Cancel = False
 
     End Sub
