@@ -551,7 +551,7 @@ Public Class frmH0703MT
     Private Sub subTANTO_Get(ByVal blnCheck As Boolean)
         Dim lngTANTO As Long
         Dim blnResult As Boolean
-        Dim enmGetMst As Integer = -14
+        Dim intMaster As Integer = -14
 
         mblnERR_On = True
         If mblnChk_Cancel = False Then
@@ -577,14 +577,14 @@ Public Class frmH0703MT
                             mblnERR_On = True
                             ' The refused code leaves the header, which shows the signed-in operator again.
                             CntHP.mcntHP_NAME(8) = Format(glngIni担当者, "00000")
-                            Call fnc検索ByMasterGet(enmGetMst, Nothing) '//MasterGET
+                            Call fnc検索ByMasterGet(intMaster, Nothing) '//MasterGET
                         End If
                     End If
                 End If
             Else
                 CntHP.mcntHP_NAME(9) = "担当者未登録"
                 mblnERR_On = True
-                Call fnc検索ByMasterGet(enmGetMst, Nothing)
+                Call fnc検索ByMasterGet(intMaster, Nothing)
             End If
         End If
         CntHP.mcntHP_Disp()
@@ -2070,7 +2070,7 @@ Err_ItemLength:
     End Sub
     Private Sub subCell_DKIN(ByVal intMRow As Integer, ByVal decDKINN As Decimal)
         Dim intI As Integer = intMRow + 1
-        Dim intTanaCode As Integer = fncCheck_CInt(txtSDate.Text)
+        Dim intDate As Integer = fncCheck_CInt(txtSDate.Text)
         With gudtMeisai(intI)
             .decDKIN = decDKINN
             Select Case .intTAXKUBN
@@ -2084,7 +2084,7 @@ Err_ItemLength:
                     Else
                         ' Tax classes 0 and 1 derive the tax-included cost from the tax-excluded
                         ' one, passing the count date along. Class 2 keeps both equal.
-                        .decDKINS = fncGet税込額(.decDKIN, gint端数処理, .intBUMON, intTanaCode)
+                        .decDKINS = fncGet税込額(.decDKIN, gint端数処理, .intBUMON, intDate)
                     End If
 
                 Case 2
@@ -2098,7 +2098,7 @@ DKIN_Set:
     End Sub
     Private Sub subCell_UKIN(ByVal intMRow As Integer, ByVal decUKINN As Decimal)
         Dim intI As Integer = intMRow + 1
-        Dim intTanaCode As Integer = fncCheck_CInt(txtSDate.Text)
+        Dim intDate As Integer = fncCheck_CInt(txtSDate.Text)
         With gudtMeisai(intI)
 
             .decUKIN = decUKINN
@@ -2108,7 +2108,7 @@ DKIN_Set:
                         .decUKINS = gudtIniValue(intI).decUKINS
                         GoTo UKIN_Set
                     Else
-                        .decUKINS = fncGet税込額(.decUKIN, gint端数処理, .intBUMON, intTanaCode)
+                        .decUKINS = fncGet税込額(.decUKIN, gint端数処理, .intBUMON, intDate)
                     End If
 
                 Case 2
@@ -2126,7 +2126,7 @@ UKIN_Set:
     End Sub
     Private Sub subCell_UKINS(ByVal intMRow As Integer, ByVal decUKINN As Decimal)
         Dim intI As Integer = intMRow + 1
-        Dim intTanaCode As Integer = fncCheck_CInt(txtSDate.Text)
+        Dim intDate As Integer = fncCheck_CInt(txtSDate.Text)
         With gudtMeisai(intI)
 
             .decUKINS = decUKINN
@@ -2139,7 +2139,7 @@ UKIN_Set:
                         .decUKIN = gudtIniValue(intI).decUKIN
                         GoTo UKINS_Set
                     Else
-                        .decUKIN = fncGet税抜額(.decUKINS, gint端数処理, .intBUMON, intTanaCode)
+                        .decUKIN = fncGet税抜額(.decUKINS, gint端数処理, .intBUMON, intDate)
                     End If
 
                 Case 2
@@ -2325,7 +2325,7 @@ UKINS_Set:
         '/**************************
         '/* DataGrid uData -> gudtMeisai()
         '/**************************
-        Dim Y, intI As Integer
+        Dim intMRow, intI As Integer
 
         ' Holds the result of the last set expansion. A negative value means a component lookup
         ' failed. Zero or a positive count both let the run continue.
@@ -2343,8 +2343,8 @@ UKINS_Set:
             .mudtKey.intDENP = fncCheck_CInt(txtDenp.Text)
         End With
 
-        For Y = 0 To Me.mrsMEISAI.RowCount - 2
-            intI = Y + 1
+        For intMRow = 0 To Me.mrsMEISAI.RowCount - 2
+            intI = intMRow + 1
             ' Only set lines (intMKUBN 1) are expanded, and only when they are not ticked for
             ' deletion, have a non-zero quantity and carry no error flag, and not for a delete,
             ' which writes no lines. All other lines go to mudtM unchanged.
@@ -2354,7 +2354,7 @@ UKINS_Set:
                 If intTNAERR < 0 Then Exit For
             End If
 
-        Next Y
+        Next intMRow
         ReDim gobjTNATZ.mudtM(gudtMeisai.Length)
         ReDim gobjTNATZ.mudtMB(lstBara.Count)
 
@@ -2368,7 +2368,7 @@ UKINS_Set:
     End Function
 
     Private Function fncAdd棚卸バラ(ByVal udtM As clsTNAT.ClsTNAT.Data_M, ByRef lstBara As List(Of clsTNAT.ClsTNAT.Data_M)) As Integer
-        Dim intI, intCount, intCookMax As Integer
+        Dim intI, intCount, intBaraMax As Integer
         Dim udtBara As clsTNAT.ClsTNAT.Data_M
 
         Dim blnResult As Boolean
@@ -2386,10 +2386,10 @@ UKINS_Set:
             End If
         End With
 
-        intCookMax = gobjSETMF.fncGetAll()
+        intBaraMax = gobjSETMF.fncGetAll()
 
-        If intCookMax <= 0 Then Return intCookMax
-        For intCount = 1 To intCookMax
+        If intBaraMax <= 0 Then Return intBaraMax
+        For intCount = 1 To intBaraMax
 
             gobjSYOHN.sub商品_Clear_All()
             With gobjSYOHN.mudtSYOHN(0)
@@ -2440,12 +2440,12 @@ UKINS_Set:
                 ' One missing component product makes the whole expansion return -1. Components
                 ' added before the failure remain in lstBara, and the caller abandons the run on
                 ' the negative result.
-                intCookMax = -1
+                intBaraMax = -1
                 Exit For
             End If
         Next intCount
 
-        Return intCookMax
+        Return intBaraMax
 
     End Function
 
@@ -2744,20 +2744,20 @@ UKINS_Set:
     End Sub
 
     Private Sub EditingControl_KeyPress(sender As Object, e As KeyPressEventArgs)
-        Dim column As NumericUpDownCell = CType(Me.mrsMEISAI.CurrentCell, NumericUpDownCell)
+        Dim objCell As NumericUpDownCell = CType(Me.mrsMEISAI.CurrentCell, NumericUpDownCell)
 
         Select Case e.KeyChar
             Case ControlChars.Cr       '// Enter Key
             Case ControlChars.Back     '// BackSpace Key
             Case "-"c
                 ' Suppress the minus sign when negative values are not allowed
-                If column.Minimum >= 0.0D Then
+                If objCell.Minimum >= 0.0D Then
                     e.Handled = True
                 End If
 
             Case "."c
                 ' Do not allow entering decimal mark if DecimalPlaces property is set to 0
-                If column.DecimalPlaces = 0 Then
+                If objCell.DecimalPlaces = 0 Then
                     e.Handled = True
                 End If
 
@@ -2780,7 +2780,7 @@ UKINS_Set:
                         ' Only the integer part counts, with the point and grouping commas
                         ' stripped. The check compares the text as it was before this key with the
                         ' length of Maximum's text.
-                        If Len(enteredText) > column.Maximum.ToString.Length Then
+                        If Len(enteredText) > objCell.Maximum.ToString.Length Then
                             e.Handled = True
                         End If
 
