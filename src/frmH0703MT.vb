@@ -486,7 +486,6 @@ Public Class frmH0703MT
                 Me.BackColor = gcolB新規
                 pnlKey.BackColor = gcolB新規
                 pnlTAIL.BackColor = gcolB新規
-                lbl処理区分.Text = gstr新規処理
                 lbl処理区分.ForeColor = gcolF新規
                 lbl処理区分.Text = gstr新規処理
                 mrsMEISAI.ReadOnly = False
@@ -494,7 +493,6 @@ Public Class frmH0703MT
                 Me.BackColor = gcolB変更
                 pnlKey.BackColor = gcolB変更
                 pnlTAIL.BackColor = gcolB変更
-                lbl処理区分.Text = gstr新規処理
                 lbl処理区分.ForeColor = gcolF変更
                 lbl処理区分.Text = gstr変更処理
                 mrsMEISAI.ReadOnly = False
@@ -502,7 +500,6 @@ Public Class frmH0703MT
                 Me.BackColor = gcolB削除
                 pnlKey.BackColor = gcolB削除
                 pnlTAIL.BackColor = gcolB削除
-                lbl処理区分.Text = gstr新規処理
                 lbl処理区分.ForeColor = gcolF削除
                 lbl処理区分.Text = gstr削除処理
                 ' Delete mode shows the slip without allowing edits.
@@ -1647,7 +1644,6 @@ Err_ItemLength:
                 If mrsMEISAI.CurrentCell.Name = "JAN" AndAlso 0 < CLng(objEos) Then
                     '    '// EOSコードの入力
                     frmEOS = New frmEosCode()
-                    intResult = 0
                     intResult = frmEOS.GetJanFromEosCode(CLng(objEos), fncCheck_CInt(txtTenpo.Text), 0)
                     If intResult = 1 Then    '//Janを取得
                         CType(sender, NumericUpDownEditingControl).Value = fncCheck_CLng(frmEOS.gstrJan)
@@ -1711,7 +1707,7 @@ Err_ItemLength:
 
         Dim intMaster As Integer
         Dim intMrow As Integer
-        Dim lngRetValue As Integer
+        Dim lngRetValue As Long
 
         If 0 < mrsMEISAI.RowCount Then     '//行有
 
@@ -1751,7 +1747,7 @@ Err_ItemLength:
 
                 Case "BUMON"
                     intMaster = 5
-                    lngRetValue = CInt(fnc検索ByMasterGet(intMaster, Nothing))
+                    lngRetValue = fnc検索ByMasterGet(intMaster, Nothing)
                     If -1 < lngRetValue Then
                         CType(sender, NumericUpDownEditingControl).Value = lngRetValue
                         mrsMEISAI.Focus()
@@ -2224,12 +2220,8 @@ UKINS_Set:
     End Sub
     Private Sub subDisp_MrsGrid(ByVal udtkey As clsTNAT.ClsTNAT.Data_Key, ByVal intM_Raed_Max As Integer)
         Dim i, intR As Integer
-        Dim lngDate As Long
-        Dim lngTenpo As Long
         Dim blnResult As Boolean
 
-        lngDate = fncCheck_CLng(txtSDate.Text)
-        lngTenpo = fncCheck_CLng(txtTenpo.Text)
         ReDim gobjSYOHN.mudtSYOHN(0)
         '/******************/
         '/*  GRIDへ　表示       */
@@ -2355,7 +2347,6 @@ UKINS_Set:
             End If
 
         Next intMRow
-        ReDim gobjTNATZ.mudtM(gudtMeisai.Length)
         ReDim gobjTNATZ.mudtMB(lstBara.Count)
 
         gobjTNATZ.mudtM = gudtMeisai
@@ -2368,12 +2359,10 @@ UKINS_Set:
     End Function
 
     Private Function fncAdd棚卸バラ(ByVal udtM As clsTNAT.ClsTNAT.Data_M, ByRef lstBara As List(Of clsTNAT.ClsTNAT.Data_M)) As Integer
-        Dim intI, intCount, intBaraMax As Integer
+        Dim intCount, intBaraMax As Integer
         Dim udtBara As clsTNAT.ClsTNAT.Data_M
 
         Dim blnResult As Boolean
-        intCount = 0
-        intI = 0
 
         With gobjSETMF
             .mintKaisya = gintIni会社
